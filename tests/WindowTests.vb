@@ -48,11 +48,12 @@ Public Class WindowTests
         Assert.Equal("Interweb Up", f.StatusBar.Panels(2).Text)
         f.Dispose()
 
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
         Try
             f = Open()
         Finally
-            WebRequest.DefaultWebProxy = WebRequest.GetSystemWebProxy()
+            WebRequest.DefaultWebProxy = proxy
         End Try
         Assert.Equal("Interweb Down", f.StatusBar.Panels(2).Text)
         Assert.Empty(f.Items("lstDays"))
