@@ -1,12 +1,13 @@
 #!/usr/bin/env bash
 # Opens the main window (or, with -t, runs the scheduled threshold check) against the stand-ins in
-# stubs/, started here unless they already run. Empty settings are pointed at the sample FTP server.
+# stubs/, started here unless they already run. The first start after a build points the empty settings
+# at the sample FTP server; later starts keep what the Config tab saved.
 set -e
 cd "$(dirname "$0")"
 exe=src/bin/Debug/net48/ycamimagemanager.exe
 [ -f $exe ] || dotnet build src
 . stubs/standins.sh
-sed -i -e 's|"FTPHost" value=""|"FTPHost" value="127.0.0.1"|' -e 's|"FTPUser" value=""|"FTPUser" value="camera"|' \
+grep -q 'c:\\temp\\zalrarex' $exe.config && sed -i -e 's|"FTPHost" value=""|"FTPHost" value="127.0.0.1"|' -e 's|"FTPUser" value=""|"FTPUser" value="camera"|' \
   -e 's|"FTPPwd" value=""|"FTPPwd" value="camera"|' -e 's|"FTPRemotePath" value=""|"FTPRemotePath" value="/images"|' \
   -e 's|"TempImageLocation" value="c:\\temp\\zalrarex"|"TempImageLocation" value="/tmp/zalrarex"|' $exe.config
 exec mono $exe "$@"
