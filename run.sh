@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Opens the main window (or, with -t, runs the scheduled threshold check) against the stand-ins in
-# stubs/, started here unless they already run. The first start after a build points the empty settings
-# at the sample FTP server; later starts keep what the Config tab saved.
+# stubs/, started here unless they already run. The first start points the empty settings of the built
+# settings file at the sample FTP server; later starts keep what the Config tab saved.
 set -e
 cd "$(dirname "$0")"
 exe=src/bin/Debug/net48/ycamimagemanager.exe
