@@ -20,13 +20,13 @@ Module TestKit
         If Directory.Exists(Images) Then Directory.Delete(Images, True)
         Directory.CreateDirectory(Images)
         For Each t In times
-            Dim name As String = Path.Combine(Images, t.ToString("yyyy-MM-dd_HHmmss") & ".jpg")
+            Dim jpg As String = Path.Combine(Images, Name(t))
             Using ms As New MemoryStream, bmp As New Bitmap(32, 24)
                 bmp.Save(ms, ImageFormat.Jpeg)
                 ms.SetLength(131072)
-                File.WriteAllBytes(name, ms.ToArray())
+                File.WriteAllBytes(jpg, ms.ToArray())
             End Using
-            File.SetLastWriteTime(name, t)
+            File.SetLastWriteTime(jpg, t)
         Next
     End Sub
 
