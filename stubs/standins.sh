@@ -9,9 +9,10 @@ export http_proxy=http://127.0.0.1:$port
 up() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  # A socket left by an Xvfb that is gone (its lock names a dead process) is not a display.
-  kill -0 $(cat /tmp/.X99-lock 2>/dev/null) 2>/dev/null ||
-    { rm -f /tmp/.X11-unix/X99; Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & }
+  # A lock and socket left by an Xvfb that is gone (the lock names no Xvfb process) are no display.
+  pid=$(cat /tmp/.X99-lock 2>/dev/null)
+  [ "$(cat "/proc/${pid// /}/comm" 2>/dev/null)" = Xvfb ] ||
+    { rm -f /tmp/.X99-lock /tmp/.X11-unix/X99; Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & }
 fi
 up 21 || { /usr/bin/python3 "$stubs/ftpserver.py" "$FTP_ROOT" >/dev/null 2>&1 & }
 up "$port" || { /usr/bin/python3 "$stubs/httpok.py" "$port" >/dev/null 2>&1 & }
