@@ -10,7 +10,7 @@ up() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   # A lock and socket left by an Xvfb that is gone (the lock names no Xvfb process) are no display.
-  pid=$(cat /tmp/.X99-lock 2>/dev/null)
+  pid=$(cat /tmp/.X99-lock 2>/dev/null || true)
   [ "$(cat "/proc/${pid// /}/comm" 2>/dev/null)" = Xvfb ] ||
     { rm -f /tmp/.X99-lock /tmp/.X11-unix/X99; Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & }
 fi
