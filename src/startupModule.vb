@@ -50,7 +50,7 @@ Module startupModule
 
         Const megabyte As Double = 1048576
         Dim space As Double = 0
-        Dim totalSize As Integer = 0
+        Dim totalSize As Long = 0
         Dim startTime As DateTime = DateTime.Now
         Dim foundOldest As Boolean = False
         Dim oldestFile As String = ""
@@ -66,13 +66,14 @@ Module startupModule
         For Each foundFTPFile As FtpListItem In ftp.GetListing(ftp.GetWorkingDirectory())
           If foundFTPFile.Type = FtpFileSystemObjectType.File Then
             fileCounter += 1
-            ' The first file the listing returns fixes the day to delete; later files are not
-            ' compared by date, so the chosen day follows the server's listing order.
-            If Not foundOldest Then
+            ' A file from an earlier day than any seen so far makes that day the one to delete, and
+            ' the files gathered for the later day are dropped.
+            If Not foundOldest OrElse foundFTPFile.Modified.ToString("yyyy-MM-dd") < oldestDay Then
               foundOldest = True
               oldestFile = foundFTPFile.Name
               oldestDate = foundFTPFile.Modified
               oldestDay = foundFTPFile.Modified.ToString("yyyy-MM-dd")
+              oldestDayFiles.Clear()
             End If
             ' Files are grouped by their calendar day as text, so any time on that date matches.
             If foundFTPFile.Modified.ToString("yyyy-MM-dd") = oldestDay Then
@@ -93,7 +94,7 @@ Module startupModule
             Try
               ' A day difference of zero or less means the chosen day is today, so today's images
               ' are kept even when over the threshold.
-              If (DateDiff(DateInterval.Day, oldestDate, Date.Today) <= 0) Then
+              If (DateDiff(DateInterval.Day, oldestDate.Date, Date.Today) <= 0) Then
                 EventLog.WriteEntry("ZALRAREX GaltaTia", "Threshold reached - but not deleting today", EventLogEntryType.Information, 104)
               Else
                 RemoteDeleteCounter = 0
@@ -106,6 +107,7 @@ Module startupModule
                 EventLog.WriteEntry("ZALRAREX GaltaTia", "Threshold reached - " + RemoteDeleteCounter.ToString + " images deleted for day=" + oldestDate.ToString("dd-MM-yyyy") + ". Num Files=" + fileCounter.ToString + " Remote Size=" + space.ToString("#.#") + "MB, Time Taken=" + endTime.Minutes.ToString + "m " + endTime.Seconds.ToString + "s", EventLogEntryType.Information, 104)
               End If
             Catch ex As Exception
+              endTime = DateTime.Now.Subtract(startTime)
               EventLog.WriteEntry("ZALRAREX GaltaTia", "Threshold reached. Failed to delete images for day=" + oldestDate.ToString("dd-MM-yyyy") + ". Num Files=" + fileCounter.ToString + " Remote Size=" + space.ToString("#.#") + "MB, Time Taken=" + endTime.Minutes.ToString + "m " + endTime.Seconds.ToString + "s. " + vbNewLine + ex.Message, EventLogEntryType.Error, 105)
             End Try
           Else
@@ -153,7 +155,7 @@ Module startupModule
 
     Try
       Dim dir As New System.IO.DirectoryInfo(FolderPath)
-      If Not dir.Exists Then
+      If Not dir.Exists AndAlso createfolder Then
         dir.Create()
         ' A fresh DirectoryInfo is read because Exists on the earlier instance can still hold the
         ' state from before Create.

@@ -35,6 +35,18 @@ Public Class CheckTests
         Assert.Contains("Threshold reached - 2 images deleted for day=" & Day(-2, 0).ToString("dd-MM-yyyy") & ". Num Files=8 Remote Size=1MB", log)
         Assert.Equal(6, Remote().Length)
         Assert.All(Remote(), Sub(n) Assert.False(n.StartsWith(Day(-2, 0).ToString("yyyy-MM-dd"))))
+
+        ' The oldest day is found by date, not by the listing's order, and a folder over 2 GB counts.
+        Serve(Day(-2, 8), Day(-1, 8), Day(-1, 12))
+        Dim big As String = Path.Combine(Images, Name(Day(-1, 8)))
+        Using fs As FileStream = File.OpenWrite(big)
+            fs.SetLength(3L * 1024 * 1024 * 1024)
+        End Using
+        File.SetLastWriteTime(big, Day(-1, 8))
+        File.SetLastWriteTime(Path.Combine(Images, Name(Day(-2, 8))), Day(0, 0, 1))
+        log = Check("1")
+        Assert.Contains("Threshold reached - 2 images deleted for day=" & Day(-1, 0).ToString("dd-MM-yyyy") & ". Num Files=3 Remote Size=3072.3MB", log)
+        Assert.Equal({Name(Day(-2, 8))}, Remote())
     End Sub
 
     <Fact>
