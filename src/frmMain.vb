@@ -18,7 +18,7 @@ Public Class frmMain
     ''' </summary>
     Private imageIndex As Integer = 0               'current remote image index
 
-    Private ftpDirectoryList As Collection          'List of image files on server
+    Private ftpDirectoryList As New Collection      'List of image files on server
 
     ' **************************************************************
     ' Initialisation
@@ -159,6 +159,7 @@ Public Class frmMain
                 fc = Nothing
             Catch ex As Exception
                 logOut("Error: " & ex.Message)
+                fc.Dispose()
             End Try
 
             ' lstFiles is refilled for the newest day before its last entry is selected.
@@ -201,8 +202,8 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' When imageName is given, k is ignored. The picture changes only when a stream was
-    ''' downloaded.
+    ''' When imageName is given, k is ignored. The picture changes only when the image was read from
+    ''' the temp folder or downloaded.
     ''' </summary>
     Private Sub getImage(ByVal k As Integer, Optional ByVal imageName As String = "")
         If Not interwebStatus Then
@@ -232,6 +233,7 @@ Public Class frmMain
         ' blank.
         If startupModule.FileExists(tempPath & "\" & remoteImage) Then
             logOut("Showing Local File")
+            ms = New MemoryStream(File.ReadAllBytes(tempPath & "\" & remoteImage))
         Else
             logOut("Downloading image: " & remoteImage)
             Application.DoEvents()
@@ -242,7 +244,9 @@ Public Class frmMain
         Application.DoEvents()
         Try
             If ms IsNot Nothing Then
+                Dim previous As Image = PictureBox1.Image
                 PictureBox1.Image = Image.FromStream(ms)
+                If previous IsNot Nothing Then previous.Dispose()
                 lblImageName.Text = remoteImage
             End If
         Catch ex As Exception
@@ -258,8 +262,8 @@ Public Class frmMain
     Public Function DownloadFileFromServer(ByVal remoteFile As String) As Stream
         Dim tries As Integer = 0
         While (True)
+            Dim fc As FtpClient = Nothing
             Try
-                Dim fc As FtpClient
                 fc = New FtpClient()
                 fc.Host = txtFTPHost.Text
                 fc.Credentials = New System.Net.NetworkCredential(txtFTPUser.Text, txtFTPPass.Text)
@@ -278,7 +282,7 @@ Public Class frmMain
                     logOut("Failed to delete. Trying again. Attempt No. " & tries.ToString & "...")
                 End If
             Finally
-
+                If fc IsNot Nothing Then fc.Dispose()
             End Try
         End While
         Return Nothing
@@ -334,38 +338,43 @@ Public Class frmMain
         fc.Host = txtFTPHost.Text
         fc.Credentials = New System.Net.NetworkCredential(txtFTPUser.Text, txtFTPPass.Text)
         fc.ConnectTimeout = 10000
-        fc.Connect()
-        Dim k As Integer
-        Dim imageCount As Integer = 0
+        Try
+            fc.Connect()
+            Dim k As Integer
+            Dim imageCount As Integer = 0
 
-        ' A non-empty dayDate means every file currently in lstFiles is deleted, which is the
-        ' selected day's list. The string itself is not used for matching.
-        If dayDate <> "" Then
-            StatusBar.progressBar.Maximum = lstFiles.Items.Count()
-            StatusBar.progressBar.Value = 0
+            ' A non-empty dayDate means every file currently in lstFiles is deleted, which is the
+            ' selected day's list. The string itself is not used for matching.
+            If dayDate <> "" Then
+                StatusBar.progressBar.Maximum = lstFiles.Items.Count()
+                StatusBar.progressBar.Value = 0
 
-            For k = 0 To lstFiles.Items.Count() - 1
-                fc.DeleteFile(txtFTPPath.Text & "/" & lstFiles.Items(k).ToString)
-                imageCount += 1
-                logOut(lstFiles.Items(k).ToString & " deleted")
-                StatusBar.progressBar.Value = k + 1
-                UpdatePBLabel()
-                Application.DoEvents()
-            Next
-        Else
-            StatusBar.progressBar.Maximum = lstFiles.SelectedItems.Count()
-            StatusBar.progressBar.Value = 0
-            For k = 0 To lstFiles.SelectedItems.Count() - 1
-                fc.DeleteFile(txtFTPPath.Text & "/" & lstFiles.SelectedItems(k).ToString)
-                imageCount += 1
-                logOut(lstFiles.SelectedItems(k).ToString & " deleted")
-                StatusBar.progressBar.Value = k + 1
-                UpdatePBLabel()
-                Application.DoEvents()
-            Next
-        End If
-        fc.Disconnect()
-        logOut("Images Deleted (" & imageCount.ToString & ")", True)
+                For k = 0 To lstFiles.Items.Count() - 1
+                    fc.DeleteFile(txtFTPPath.Text & "/" & lstFiles.Items(k).ToString)
+                    imageCount += 1
+                    logOut(lstFiles.Items(k).ToString & " deleted")
+                    StatusBar.progressBar.Value = k + 1
+                    UpdatePBLabel()
+                    Application.DoEvents()
+                Next
+            Else
+                StatusBar.progressBar.Maximum = lstFiles.SelectedItems.Count()
+                StatusBar.progressBar.Value = 0
+                For k = 0 To lstFiles.SelectedItems.Count() - 1
+                    fc.DeleteFile(txtFTPPath.Text & "/" & lstFiles.SelectedItems(k).ToString)
+                    imageCount += 1
+                    logOut(lstFiles.SelectedItems(k).ToString & " deleted")
+                    StatusBar.progressBar.Value = k + 1
+                    UpdatePBLabel()
+                    Application.DoEvents()
+                Next
+            End If
+            fc.Disconnect()
+            logOut("Images Deleted (" & imageCount.ToString & ")", True)
+        Catch ex As Exception
+            logOut("Error: " & ex.Message)
+            fc.Dispose()
+        End Try
         chkRefresh.Enabled = True
         chkRefresh.Checked = rState
         ' Relists after deleting, unless the user had refresh disabled.
@@ -544,7 +553,9 @@ Public Class frmMain
         ' Drawn straight onto the bar, so the text lasts only until the bar next repaints.
         Dim g As System.Drawing.Graphics = StatusBar.progressBar.CreateGraphics()
 
-        g.DrawString(str, New System.Drawing.Font("Verdana", 8, System.Drawing.FontStyle.Regular), New System.Drawing.SolidBrush(System.Drawing.Color.White), 5, 0)
+        Using labelFont As New System.Drawing.Font("Verdana", 8, System.Drawing.FontStyle.Regular)
+            g.DrawString(str, labelFont, System.Drawing.Brushes.White, 5, 0)
+        End Using
 
         g.Dispose()
 

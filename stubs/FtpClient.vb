@@ -60,6 +60,10 @@ Namespace Global.System.Net.FtpClient
         Public Sub DeleteFile(ByVal path As String)
             client.DeleteFile(path)
         End Sub
+
+        Public Sub Dispose()
+            client.Dispose()
+        End Sub
     End Class
 
 End Namespace

@@ -57,6 +57,8 @@ Public Class WindowTests
         End Try
         Assert.Equal("Interweb Down", f.StatusBar.Panels(2).Text)
         Assert.Empty(f.Items("lstDays"))
+        f.Ctl(Of Button)("btnNext").PerformClick()
+        f.Ctl(Of Button)("btnLast").PerformClick()
     End Sub
 
     <Fact>
@@ -111,6 +113,19 @@ Public Class WindowTests
         Assert.Equal(Name(Day(0, 0, 1)), Text("lblImageName"))
         f.Ctl(Of Button)("btnNext").PerformClick()
         Assert.Equal(Name(Day(0, 0, 2)), Text("lblImageName"))
+
+        ' An image already in the temp folder is shown from there.
+        Dim local As String = Path.Combine(Text("txtTempLocation"), Name(Day(-2, 8)))
+        Using bmp As New Bitmap(7, 5)
+            bmp.Save(local)
+        End Using
+        Try
+            f.Ctl(Of Button)("btnBegin").PerformClick()
+            Assert.Equal(Name(Day(-2, 8)), Text("lblImageName"))
+            Assert.Equal(New Size(7, 5), picture.Image.Size)
+        Finally
+            File.Delete(local)
+        End Try
     End Sub
 
     <Fact>
@@ -133,6 +148,15 @@ Public Class WindowTests
         Assert.Contains(Name(Day(0, 0, 1)) & " deleted", log)
         Assert.Contains(Name(Day(0, 0, 2)) & " deleted", log)
         Assert.Equal({Name(Day(0, 0, 3))}, f.Items("lstFiles"))
+
+        ' A failed delete is logged, and refresh is given back.
+        File.Delete(Path.Combine(Images, Name(Day(0, 0, 3))))
+        files.SelectedIndex = 0
+        Answer("Yes")
+        Menu("lstFiles").PerformClick()
+        Assert.Contains(f.Items("lstLog"), Function(l) l.Contains("Error: "))
+        Assert.True(f.Ctl(Of CheckBox)("chkRefresh").Enabled)
+        Assert.False(f.Ctl(Of CheckBox)("chkRefresh").Checked)
     End Sub
 
     <Fact>
