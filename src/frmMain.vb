@@ -312,6 +312,9 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuDeleteDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteDay.Click
+        If lstDays.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         Dim dayDate As Date = Date.Parse(lstDays.SelectedItem.ToString)
         Dim result As Integer = MessageBox.Show("Really Delete All Remote Images for " & lstDays.SelectedItem.ToString & " ?", "Delete Remote Images", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If result = DialogResult.Yes Then
@@ -418,7 +421,7 @@ Public Class frmMain
     Private Sub btnPrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrev.Click
         ' Navigation is clamped to the range 1 to ftpDirectoryList.Count.
         If imageIndex > 1 Then
-            imageIndex -= 1
+            imageIndex = Math.Min(imageIndex - 1, ftpDirectoryList.Count)
             getImage(imageIndex)
         End If
     End Sub

@@ -59,6 +59,7 @@ Public Class WindowTests
         Assert.Empty(f.Items("lstDays"))
         f.Ctl(Of Button)("btnNext").PerformClick()
         f.Ctl(Of Button)("btnLast").PerformClick()
+        Menu("lstDays").PerformClick()
     End Sub
 
     <Fact>
@@ -126,6 +127,14 @@ Public Class WindowTests
         Finally
             File.Delete(local)
         End Try
+
+        ' Prev after a relist that shortened the listing goes to its last image.
+        f.Ctl(Of Button)("btnLast").PerformClick()
+        f.Ctl(Of CheckBox)("chkShowLast").Checked = False
+        Serve(Day(-2, 8), Day(-2, 12))
+        f.Ctl(Of Button)("btnRun").PerformClick()
+        f.Ctl(Of Button)("btnPrev").PerformClick()
+        Assert.Equal(Name(Day(-2, 12)), Text("lblImageName"))
     End Sub
 
     <Fact>
