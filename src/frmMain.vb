@@ -187,8 +187,7 @@ Public Class frmMain
                 lblTotalNum.Text = ftpDirectoryList.Count.ToString & " files "
             End If
 
-            Dim [end] As DateTime = DateTime.Now
-            Dim timeTaken As TimeSpan = [end].Subtract(start)
+            Dim timeTaken As TimeSpan = DateTime.Now.Subtract(start)
 
             logOut("Remote Directory Retrieved. Time Taken=" & timeTaken.Minutes.ToString & "m " & timeTaken.Seconds.ToString & "s", True)
             btnRun.Enabled = True
@@ -237,7 +236,6 @@ Public Class frmMain
         Else
             logOut("Downloading image: " & remoteImage)
             Application.DoEvents()
-            Dim start As DateTime = DateTime.Now
             ms = DownloadFileFromServer(remoteImage)
             logOut("Image Retrieved")
         End If
@@ -328,7 +326,6 @@ Public Class frmMain
     ''' </summary>
     Private Sub deleteImages(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal dayDate As String)
 
-        Dim start As DateTime = DateTime.Now
         Dim rState As Boolean = chkRefresh.Checked
         chkRefresh.Enabled = False
         If Not chkRefresh.Checked Then
@@ -474,8 +471,7 @@ Public Class frmMain
             Exit Sub
         End If
         Dim j As Integer
-        Dim c As Integer = ftpDirectoryList.Count
-        For j = 1 To c
+        For j = 1 To ftpDirectoryList.Count
             If ftpDirectoryList.Item(j).ToString = lstFiles.SelectedItem.ToString Then
                 imageIndex = j
                 getImage(j)

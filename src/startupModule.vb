@@ -53,7 +53,6 @@ Module startupModule
         Dim totalSize As Long = 0
         Dim startTime As DateTime = DateTime.Now
         Dim foundOldest As Boolean = False
-        Dim oldestFile As String = ""
         Dim fileCounter As Integer = 0
         Dim oldestDayFiles As New Collection
         Dim oldestDay As String = ""
@@ -70,7 +69,6 @@ Module startupModule
             ' the files gathered for the later day are dropped.
             If Not foundOldest OrElse foundFTPFile.Modified.ToString("yyyy-MM-dd") < oldestDay Then
               foundOldest = True
-              oldestFile = foundFTPFile.Name
               oldestDate = foundFTPFile.Modified
               oldestDay = foundFTPFile.Modified.ToString("yyyy-MM-dd")
               oldestDayFiles.Clear()
@@ -100,7 +98,7 @@ Module startupModule
                 RemoteDeleteCounter = 0
                 ' Collection is one-based, so the loop runs from 1 to Count.
                 For i = 1 To oldestDayFiles.Count
-                  ftp.DeleteFile(CStr(oldestDayFiles(i)))
+                  ftp.DeleteFile(oldestDayFiles(i))
                   RemoteDeleteCounter = RemoteDeleteCounter + 1
                 Next
                 endTime = DateTime.Now.Subtract(startTime)
