@@ -56,11 +56,11 @@ Public Class frmMain
         Application.DoEvents()
     End Sub
 
-    Private Sub setProgressBarText(ByVal msg As String)
+    Private Sub setStatusBarText(ByVal msg As String)
         StatusBar.Panels(0).Text = msg
     End Sub
 
-    Private Sub setProgressBarDate(ByVal msg As String)
+    Private Sub setStatusBarDate(ByVal msg As String)
         StatusBar.Panels(3).Text = msg
     End Sub
 
@@ -103,7 +103,7 @@ Public Class frmMain
         lstLog.Items.Add("[" & DateTime.Now.ToString & "]  " & msg)
         lstLog.SelectedIndex = lstLog.Items.Count - 1
         If sbOut Then
-            setProgressBarText(msg)
+            setStatusBarText(msg)
         End If
     End Sub
 
@@ -212,7 +212,7 @@ Public Class frmMain
         If ftpDirectoryList.Count <= 0 Then
             Exit Sub
         End If
-        setProgressBarText("")
+        setStatusBarText("")
         Dim remoteImage As String
 
         If imageName <> "" Then
@@ -298,7 +298,7 @@ Public Class frmMain
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        setProgressBarDate(DateTime.Now.ToString)
+        setStatusBarDate(DateTime.Now.ToString)
     End Sub
 
     Private Sub mnuDeleteImages_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeleteImages.Click
@@ -487,16 +487,16 @@ Public Class frmMain
         ' Parses text written by ToLongDateString in getFTPDirectoryList, so both steps depend on
         ' the same current culture.
         Dim dayDate As String = Date.Parse(lstDays.SelectedItem.ToString).ToString("yyyy-MM-dd")
-        Dim flag As Boolean = False
+        Dim dayFound As Boolean = False
         lstFiles.Items.Clear()
         ' Assumes file names start with the yyyy-MM-dd date and that one day's files are adjacent
         ' in the listing. The loop stops at the first non-matching name after a run of matches.
         For i As Integer = 1 To ftpDirectoryList.Count
             If ftpDirectoryList.Item(i).ToString.StartsWith(dayDate) Then
-                flag = True
+                dayFound = True
                 lstFiles.Items.Add(ftpDirectoryList.Item(i).ToString)
             Else
-                If flag Then
+                If dayFound Then
                     Exit Sub
                 End If
             End If
@@ -567,28 +567,28 @@ Public Class frmMain
     Private Sub InitializeStatusBar()
         Dim sbTextmsg As New System.Windows.Forms.StatusBarPanel
         Dim sbProgress As New System.Windows.Forms.StatusBarPanel
-        Dim sbTextdate As New System.Windows.Forms.StatusBarPanel
-        Dim sbTextmiss As New System.Windows.Forms.StatusBarPanel
+        Dim sbTextconnection As New System.Windows.Forms.StatusBarPanel
+        Dim sbTextclock As New System.Windows.Forms.StatusBarPanel
 
         sbTextmsg.Text = "ZALRAREX Image Manager"
         sbTextmsg.AutoSize = StatusBarPanelAutoSize.Contents
         sbProgress.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
-        sbTextdate.Text = ""
-        sbTextdate.AutoSize = StatusBarPanelAutoSize.Contents
-        sbTextmiss.AutoSize = StatusBarPanelAutoSize.Contents
+        sbTextconnection.Text = ""
+        sbTextconnection.AutoSize = StatusBarPanelAutoSize.Contents
+        sbTextclock.AutoSize = StatusBarPanelAutoSize.Contents
 
         ' Add Main Panel
         With StatusBar
             .Panels.Add(sbTextmsg)
             .Panels.Add(sbProgress)
-            .Panels.Add(sbTextdate)
-            .Panels.Add(sbTextmiss)
+            .Panels.Add(sbTextconnection)
+            .Panels.Add(sbTextclock)
             .ShowPanels = True
 
             ' Must come after the panels are added, because the setter indexes Panels. Index 1 is
             ' sbProgress. The panel order is 0 message, 1 progress, 2 connection state and 3
-            ' clock, and the setProgressBar* helpers rely on it.
-            .setProgressBar = 1
+            ' clock, and setStatusBarText and setStatusBarDate rely on it.
+            .ProgressBarPanel = 1
             .progressBar.Minimum = 0
             .progressBar.Maximum = 100
             .progressBar.Style = ProgressBarStyle.Continuous
@@ -601,7 +601,7 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' A StatusBar that hosts a ProgressBar over the panel marked by setProgressBar. The bar stays
+    ''' A StatusBar that hosts a ProgressBar over the panel marked by ProgressBarPanel. The bar stays
     ''' hidden until that panel is first owner-drawn.
     ''' </summary>
     Public Class ProgressStatus
@@ -610,7 +610,7 @@ Public Class frmMain
         ''' <summary>
         ''' -1 means no panel has been chosen to carry the bar yet.
         ''' </summary>
-        Private _progressBar As Integer = -1
+        Private _progressBarPanel As Integer = -1
 
         Public Sub New()
             MyBase.New()
@@ -618,13 +618,13 @@ Public Class frmMain
             Me.Controls.Add(progressBar)
         End Sub
 
-        Public Property setProgressBar() As Integer
+        Public Property ProgressBarPanel() As Integer
             Get
-                Return _progressBar
+                Return _progressBarPanel
             End Get
-            Set(ByVal ss As Integer)
-                _progressBar = ss
-                Me.Panels(Me._progressBar).Style = StatusBarPanelStyle.OwnerDraw
+            Set(ByVal value As Integer)
+                _progressBarPanel = value
+                Me.Panels(Me._progressBarPanel).Style = StatusBarPanelStyle.OwnerDraw
             End Set
         End Property
 
